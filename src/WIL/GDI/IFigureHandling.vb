@@ -30,4 +30,17 @@ Namespace WIL.GDI
 
     End Structure
 
+    ''' <summary>
+    ''' The drag in hand: the index of its figure in Figures, the grip (FigureOverlay's Grip constants),
+    ''' the mode, and the image point where the drag stood last. A default MouseInfo holds no grip.
+    ''' </summary>
+    Public Structure MouseInfo
+
+        Dim Figure As Integer
+        Dim Grip As Integer
+        Dim Mode As FigureHandlingMode
+        Dim Last As FVIL.Data.CFviPoint
+
+    End Structure
+
 End Namespace
