@@ -11,7 +11,8 @@ Namespace FVIL.File
         ''' </summary>
         Public Shared Sub LoadImageFile(ByVal path As String, ByVal image As CFviImage, ByVal mode As PixelMode)
             Try
-                Using picture As New Bitmap(path)
+                ' Drawn into a 32-bit copy: an indexed picture can't be read as 32-bit in place.
+                Using file As New Bitmap(path), picture As New Bitmap(file)
                     image.FromBitmap(picture)
                 End Using
             Catch ex As Exception
