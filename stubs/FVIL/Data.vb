@@ -39,7 +39,8 @@ Namespace FVIL.Data
         ''' </summary>
         Friend Sub FromBitmap(ByVal picture As Bitmap)
             Allocate(picture.Width, picture.Height)
-            Dim argb As Integer() = LockedPixels(picture, Sub(data, values) Runtime.InteropServices.Marshal.Copy(data.Scan0, values, 0, values.Length))
+            Dim argb(m_pixels.Length - 1) As Integer
+            Locked(picture, Sub(data) Runtime.InteropServices.Marshal.Copy(data.Scan0, argb, 0, argb.Length))
             For i As Integer = 0 To m_pixels.Length - 1
                 Dim c As Integer = argb(i)
                 m_pixels(i) = CByte(System.Math.Round(0.299 * ((c >> 16) And 255) + 0.587 * ((c >> 8) And 255) + 0.114 * (c And 255)))
@@ -53,20 +54,21 @@ Namespace FVIL.Data
                 Dim v As Integer = m_pixels(i)
                 argb(i) = &HFF000000 Or (v << 16) Or (v << 8) Or v
             Next
-            LockedPixels(picture, Sub(data, values) Runtime.InteropServices.Marshal.Copy(argb, 0, data.Scan0, argb.Length))
+            Locked(picture, Sub(data) Runtime.InteropServices.Marshal.Copy(argb, 0, data.Scan0, argb.Length))
             Return picture
         End Function
 
-        Private Shared Function LockedPixels(ByVal picture As Bitmap, ByVal copy As Action(Of BitmapData, Integer())) As Integer()
-            Dim values(picture.Width * picture.Height - 1) As Integer
+        ''' <summary>
+        ''' Runs copy on the picture's pixels, locked as 32-bit ARGB.
+        ''' </summary>
+        Private Shared Sub Locked(ByVal picture As Bitmap, ByVal copy As Action(Of BitmapData))
             Dim data As BitmapData = picture.LockBits(New Rectangle(0, 0, picture.Width, picture.Height), ImageLockMode.ReadWrite, PixelFormat.Format32bppArgb)
             Try
-                copy(data, values)
+                copy(data)
             Finally
                 picture.UnlockBits(data)
             End Try
-            Return values
-        End Function
+        End Sub
 
     End Class
 

@@ -30,7 +30,8 @@ Namespace FVIL.Video
                     If line.StartsWith("[") Then
                         section = line.Trim("["c, "]"c)
                     ElseIf section.Equals("Video", StringComparison.OrdinalIgnoreCase) AndAlso line.Contains("=") Then
-                        settings(line.Substring(0, line.IndexOf("="c)).Trim()) = line.Substring(line.IndexOf("="c) + 1).Trim()
+                        Dim pair As String() = line.Split({"="c}, 2)
+                        settings(pair(0).Trim()) = pair(1).Trim()
                     End If
                 Next
             Catch ex As Exception
@@ -43,17 +44,15 @@ Namespace FVIL.Video
                 Return Nothing
             End If
 
-            Dim value As Func(Of String, Double) = Function(key) If(settings.ContainsKey(key), Val(settings(key)), 0)
+            Dim text As Func(Of String, String) = Function(key) If(settings.ContainsKey(key), settings(key), "")
             Dim video As CFviVideo
             Select Case type
                 Case DeviceType.DEVICE_BOARD_FHC3312 : video = New CFviVideoFHC3312
                 Case DeviceType.DEVICE_BOARD_FHC3313 : video = New CFviVideoFHC3313
                 Case Else : video = New CFviVideo
             End Select
-            Dim source As String = ""
-            settings.TryGetValue("Source", source)
-            video.Open(type, CInt(value("Width")), CInt(value("Height")), CUInt(value("Trigger")), CUInt(value("ExposureTime")),
-                       IO.Path.Combine(IO.Path.GetDirectoryName(IO.Path.GetFullPath(iniPath)), source))
+            video.Open(type, CInt(Val(text("Width"))), CInt(Val(text("Height"))), CUInt(Val(text("Trigger"))), CUInt(Val(text("ExposureTime"))),
+                       IO.Path.Combine(IO.Path.GetDirectoryName(IO.Path.GetFullPath(iniPath)), text("Source")))
             Return video
         End Function
 
