@@ -104,6 +104,15 @@ Public Class MainWindow
         RunOn(View, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, toX, toY, 0))
     End Sub
 
+    ''' <summary>
+    ''' Holds or releases Control in the keyboard state that Control.ModifierKeys reads (Mono's X11
+    ''' keyboard), which a key press reaching any window of the program sets.
+    ''' </summary>
+    Public Shared Sub HoldControl(ByVal held As Boolean)
+        Dim keyboard As Object = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", Flags).GetValue(Nothing)
+        Member(Of Byte())(keyboard, "key_state_table")(Keys.ControlKey) = If(held, CByte(&H80), CByte(0))
+    End Sub
+
     Public Function Member(Of T)(ByVal name As String) As T
         Return Member(Of T)(Form, name)
     End Function

@@ -40,13 +40,17 @@ Public Class ScanLineTests
     End Sub
 
     <Fact>
-    Public Sub ControlDrag_TurnsTheLineAboutItsCentre()
+    Public Sub ControlHeldAtThePress_TurnsTheLineAboutItsCentre_WhileAButtonHasTheFocus()
         Using window As New MainWindow()
-            MainWindow.RunOn(window.View, "OnKeyDown", New KeyEventArgs(Keys.ControlKey Or Keys.Control))
-            ' About the centre (50, 50) the pointer turns from 45 to 135 degrees.
-            window.Drag(100, 100, 0, 100)
+            window.Form.ActiveControl = window.Member(Of Button)("ButtonDetection")
+            MainWindow.HoldControl(True)
+            Try
+                ' About the centre (50, 50) the pointer turns from 45 to 135 degrees.
+                window.Drag(100, 100, 0, 100)
+            Finally
+                MainWindow.HoldControl(False)
+            End Try
             Assert.Equal({100.0, 0.0, 0.0, 100.0}, Ends(window.Line))
-            MainWindow.RunOn(window.View, "OnKeyUp", New KeyEventArgs(Keys.ControlKey))
             window.Drag(0, 100, 10, 100)
             Assert.Equal({100.0, 0.0, 10.0, 100.0}, Ends(window.Line))
         End Using

@@ -2,8 +2,8 @@ Namespace WIL.GDI
 
     ''' <summary>
     ''' An overlay whose line segments the user edits with the mouse while Active: dragging near an end
-    ''' point moves that end, dragging elsewhere on the segment moves it whole, and with Control held the
-    ''' segment turns about its centre.
+    ''' point moves that end, dragging elsewhere on the segment moves it whole, and with Control held at the
+    ''' press of the mouse button the segment turns about its centre.
     ''' </summary>
     Public Class FigureOverlay
         Inherits FVIL.GDI.CFviOverlay
@@ -23,15 +23,12 @@ Namespace WIL.GDI
 
         Private m_view As FVIL.Forms.CFviImageView
         Private m_mouse As MouseInfo
-        Private m_key As KeyboardInfo
 
         Public Sub AddMouseEventHandler(ByVal view As FVIL.Forms.CFviImageView)
             m_view = view
             AddHandler view.MouseDown, AddressOf View_MouseDown
             AddHandler view.MouseMove, AddressOf View_MouseMove
             AddHandler view.MouseUp, Sub(sender, e) m_mouse.Grip = GripNone
-            AddHandler view.KeyDown, Sub(sender, e) m_key = ToKeyboardInfo(e, True)
-            AddHandler view.KeyUp, Sub(sender, e) m_key = ToKeyboardInfo(e, False)
         End Sub
 
         Public Function ChangeCursor(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs, _
@@ -79,7 +76,8 @@ Namespace WIL.GDI
             If Not Active OrElse e.Button <> MouseButtons.Left Then Return
             m_mouse.Last = ToImage(e.Location)
             m_mouse.Grip = FindGrip(m_mouse.Last, m_mouse.Figure)
-            m_mouse.Mode = If(m_key.Control, FigureHandlingMode.Rotate, FigureHandlingMode.Normal)
+            ' Control is read from the keyboard itself, wherever the focus is.
+            m_mouse.Mode = If((Control.ModifierKeys And Keys.Control) = Keys.Control, FigureHandlingMode.Rotate, FigureHandlingMode.Normal)
         End Sub
 
         Private Sub View_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
@@ -88,7 +86,7 @@ Namespace WIL.GDI
             If m_mouse.Grip = GripNone Then
                 Dim figure As Integer
                 m_view.Cursor = CType(ChangeCursor(sender, e, FindGrip(current, figure)), Cursor)
-            ElseIf ModifyFigure(current, m_mouse, m_key) Then
+            ElseIf ModifyFigure(current, m_mouse, Nothing) Then
                 m_mouse.Last = current
                 m_view.Refresh()
             End If
@@ -143,18 +141,6 @@ Namespace WIL.GDI
             Dim cos As Double = System.Math.Cos(turn.Radian)
             Dim sin As Double = System.Math.Sin(turn.Radian)
             Return Math.Addition(New FVIL.Data.CFviPoint(offset.X * cos - offset.Y * sin, offset.X * sin + offset.Y * cos), center)
-        End Function
-
-        Private Shared Function ToKeyboardInfo(ByVal e As KeyEventArgs, ByVal isDown As Boolean) As KeyboardInfo
-            Dim key As KeyboardInfo
-            key.IsDown = isDown
-            key.Alt = e.Alt
-            key.Control = e.Control
-            key.Shift = e.Shift
-            key.KeyCode = e.KeyCode
-            key.KeyData = e.KeyData
-            key.KeyValue = e.KeyValue
-            Return key
         End Function
 
     End Class
