@@ -96,10 +96,12 @@ Public Class MainWindow
     End Function
 
     ''' <summary>
-    ''' A left-button drag on the image view, in display pixels.
+    ''' A left-button drag on the image view, in display pixels, that moves first to the midpoint and
+    ''' then to the end, so that a move follows another as in a user's drag.
     ''' </summary>
     Public Sub Drag(ByVal fromX As Integer, ByVal fromY As Integer, ByVal toX As Integer, ByVal toY As Integer)
         RunOn(View, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, fromX, fromY, 0))
+        RunOn(View, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, (fromX + toX) \ 2, (fromY + toY) \ 2, 0))
         RunOn(View, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, toX, toY, 0))
         RunOn(View, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, toX, toY, 0))
     End Sub

@@ -61,7 +61,8 @@ Namespace WIL.GDI
                 start = Rotate(start, center, turn)
                 [end] = Rotate([end], center, turn)
             Else
-                Dim move As FVIL.Data.CFviPoint = Math.Subtraction(current, info.Last)
+                ' Math.Subtraction writes into its first operand; current stays, as it becomes the next Last.
+                Dim move As FVIL.Data.CFviPoint = Math.Subtraction(New FVIL.Data.CFviPoint(current.X, current.Y), info.Last)
                 If info.Grip <> GripEnd Then start = Math.Addition(start, move)
                 If info.Grip <> GripStart Then [end] = Math.Addition([end], move)
             End If
