@@ -38,13 +38,12 @@ Namespace FVIL.Video
                 Return Nothing
             End Try
 
+            Dim text As Func(Of String, String) = Function(key) If(settings.ContainsKey(key), settings(key), "")
             Dim type As DeviceType
-            If Not settings.ContainsKey("DeviceType") OrElse Not [Enum].TryParse(settings("DeviceType"), type) _
-                OrElse Not [Enum].IsDefined(GetType(DeviceType), type) Then
+            If Not [Enum].TryParse(text("DeviceType"), type) OrElse Not [Enum].IsDefined(GetType(DeviceType), type) Then
                 Return Nothing
             End If
 
-            Dim text As Func(Of String, String) = Function(key) If(settings.ContainsKey(key), settings(key), "")
             Dim video As CFviVideo
             Select Case type
                 Case DeviceType.DEVICE_BOARD_FHC3312 : video = New CFviVideoFHC3312
