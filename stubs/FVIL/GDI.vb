@@ -176,14 +176,8 @@ Namespace FVIL.GDI
         Friend Overrides Sub Draw(ByVal g As Graphics, ByVal toView As Func(Of Double, Double, PointF))
             Dim p1 As PointF = toView(Left, Top)
             Dim p2 As PointF = toView(Right, Bottom)
-            Dim area As New RectangleF(p1.X, p1.Y, p2.X - p1.X, p2.Y - p1.Y)
-            If FillEnable Then
-                Using fill As New SolidBrush(Color.FromArgb(FillAlpha, FillColor))
-                    g.FillRectangle(fill, area)
-                End Using
-            End If
             Using rectanglePen As System.Drawing.Pen = NewPen()
-                g.DrawRectangle(rectanglePen, area.X, area.Y, area.Width, area.Height)
+                g.DrawRectangle(rectanglePen, p1.X, p1.Y, p2.X - p1.X, p2.Y - p1.Y)
             End Using
         End Sub
 
