@@ -21,8 +21,9 @@ Public Class Form_BROWSEINI
             DialogResult = DialogResult.OK
         Else
             MessageBox.Show("カメラ設定ファイルを選択してください。", "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            Exit Sub
         End If
-        ' Runs on both branches, so after the error a modal caller gets Cancel.
+        ' Reached only with a path or ファイル使用: after the error the dialog stays open for a file.
         Me.Close()
     End Sub
 

@@ -17,9 +17,23 @@ Public Class CameraTests
     End Sub
 
     <Fact>
-    Public Sub EmptyPath_ShowsTheError_AndTheProgramCloses()
-        Using window As New MainWindow(ini:="")
+    Public Sub EmptyPath_ShowsTheError_AndTheDialogStaysForAFile()
+        Dim stayed As Boolean
+        Using window As New MainWindow(choose:=Sub(opened, browse)
+                                                   MainWindow.Member(Of Button)(browse, "ButtonOK").PerformClick()
+                                                   stayed = browse.Visible
+                                                   MainWindow.Member(Of TextBox)(browse, "TextBoxPath").Text = MainWindow.Stubs & "/Sample.ini"
+                                                   MainWindow.Member(Of Button)(browse, "ButtonOK").PerformClick()
+                                               End Sub)
             Assert.Equal({"カメラ設定ファイルを選択してください。"}, window.Messages)
+            Assert.True(stayed)
+            Assert.True(window.Member(Of Button)("ButtonGrabOne").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheDialog_ClosesTheProgram()
+        Using window As New MainWindow(choose:=Sub(opened, browse) browse.Close())
             Assert.True(window.Form.IsDisposed)
         End Using
     End Sub
