@@ -188,10 +188,10 @@ Public Class Form_LINE_EDGE_SAMPLE
     ''' <param name="e">イベントパラメータ</param>
     ''' <remarks></remarks>
     Private Sub ButtonGrabOne_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGrabOne.Click
-        Dim outCont As FVIL.Video.CFviContinuousGrabFHC3312
-        Dim usbCont As FVIL.Video.CFviContinuousGrabFHC3313
-        Dim U_VideoFHC3312 As FVIL.Video.CFviVideoFHC3312
-        Dim U_VideoFHC3313 As FVIL.Video.CFviVideoFHC3313
+        Dim contGrab3312 As FVIL.Video.CFviContinuousGrabFHC3312
+        Dim contGrab3313 As FVIL.Video.CFviContinuousGrabFHC3313
+        Dim videoFHC3312 As FVIL.Video.CFviVideoFHC3312
+        Dim videoFHC3313 As FVIL.Video.CFviVideoFHC3313
 
         Try
             '取得した線分に対して、エッジ検出を行う
@@ -212,23 +212,23 @@ Public Class Form_LINE_EDGE_SAMPLE
                     msec = m_timer.Stop()
 
                 Case FVIL.Video.DeviceType.DEVICE_BOARD_FHC3312                      'FHC3312の時
-                    U_VideoFHC3312 = CType(m_video, CFviVideoFHC3312)
-                    outCont = U_VideoFHC3312.ContinuousGrab
+                    videoFHC3312 = CType(m_video, CFviVideoFHC3312)
+                    contGrab3312 = videoFHC3312.ContinuousGrab
                     ' The ring memory is locked to m_image before the timer starts, so the
                     ' measured time covers only the grab.
-                    outCont.MemoryLock(m_image)                                'リングメモリのロック
+                    contGrab3312.MemoryLock(m_image)                                'リングメモリのロック
                     m_timer.Start()                                                      'タイマーのスタート
-                    outCont.GrabSync(1)                                             '1枚目を取り込む
+                    contGrab3312.GrabSync(1)                                             '1枚目を取り込む
                     msec = m_timer.Stop()
 
                 Case FVIL.Video.DeviceType.DEVICE_BOARD_FHC3313                      'FHC3313の時
-                    U_VideoFHC3313 = CType(m_video, CFviVideoFHC3313)
-                    usbCont = U_VideoFHC3313.ContinuousGrab
+                    videoFHC3313 = CType(m_video, CFviVideoFHC3313)
+                    contGrab3313 = videoFHC3313.ContinuousGrab
                     ' Same order as the FHC3312 branch: lock, start the timer, grab one frame,
                     ' stop.
-                    usbCont.MemoryLock(m_image)                       'リングメモリのロック
+                    contGrab3313.MemoryLock(m_image)                       'リングメモリのロック
                     m_timer.Start()                                             'タイマーのスタート
-                    usbCont.GrabSync(1)                               '1枚目を取り込む
+                    contGrab3313.GrabSync(1)                               '1枚目を取り込む
                     msec = m_timer.Stop()
             End Select
 
