@@ -160,8 +160,8 @@ Public Class Form_LINE_EDGE_SAMPLE
                 '取り込み指定ボタン
                 ButtonGrabOne.Enabled = True
 
-            Catch outM_VideoException As FVIL.CFviException
-                MessageBox.Show(String.Format("ErrorCode={0}", outM_VideoException.ErrorCode), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Catch ex As FVIL.CFviException
+                MessageBox.Show(String.Format("ErrorCode={0}", ex.ErrorCode), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Catch exception As Exception
                 MessageBox.Show(exception.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -239,8 +239,8 @@ Public Class Form_LINE_EDGE_SAMPLE
             m_lineedge.SrcImages(0) = m_image
 
             CFviImageView1.Refresh()
-        Catch e1 As FVIL.CFviException
-            MessageBox.Show(String.Format("ErrorCode={0}", e1.ErrorCode), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Catch ex As FVIL.CFviException
+            MessageBox.Show(String.Format("ErrorCode={0}", ex.ErrorCode), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch exception As Exception
             MessageBox.Show(exception.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -328,10 +328,10 @@ Public Class Form_LINE_EDGE_SAMPLE
 
             CFviImageView1.Refresh()
 
-        Catch eL As FVIL.CFviException
-            MessageBox.Show(String.Format("ErrorCode={0}", eL.ErrorCode), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Catch exceptionL As Exception
-            MessageBox.Show(exceptionL.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Catch ex As FVIL.CFviException
+            MessageBox.Show(String.Format("ErrorCode={0}", ex.ErrorCode), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Catch exception As Exception
+            MessageBox.Show(exception.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         'ビデオ画像を読み込み（End） 
         CFviImageView1.Refresh()
@@ -365,9 +365,9 @@ Public Class Form_LINE_EDGE_SAMPLE
         If SaveFileDialog.ShowDialog(Me) = DialogResult.OK Then
             Try
                 FVIL.File.Function.SaveImageFile(SaveFileDialog.FileName(), CFviImageView1.Image())
-            Catch exceptionL As FVIL.CFviException
-                s_err_msg = String.Format("ライブラリが例外を発行しました。code={0} func={1}", exceptionL.ErrorCode, exceptionL.Function)
-                Select Case exceptionL.ErrorCode
+            Catch ex As FVIL.CFviException
+                s_err_msg = String.Format("ライブラリが例外を発行しました。code={0} func={1}", ex.ErrorCode, ex.Function)
+                Select Case ex.ErrorCode
                     ' The Raw-format hint is added only for these two codes. Other library errors
                     ' show just the code and function.
                     Case FVIL.ErrorCode.UNSUPPORTED_IMAGE, FVIL.ErrorCode.WRONG_FORMAT_ALLOCATION
