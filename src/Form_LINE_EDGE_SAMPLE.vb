@@ -23,7 +23,7 @@ Public Class Form_LINE_EDGE_SAMPLE
 
     'タイマー
     Private m_timer As New FVIL.CFviTimeCounter
-    Public formBroseIni As New Form_BROWSEINI
+    Public formBrowseIni As New Form_BROWSEINI
     Public m_strIniFilePath As String     'ini取得時のパス格納用
 
     Private m_flgVideoOpened As Boolean         'ビデオが取り得できる状態か？
@@ -200,7 +200,7 @@ Public Class Form_LINE_EDGE_SAMPLE
             m_overlay.Figures.Clear()               'エッジ再検出による重複を防ぐ
             ListViewResult.Items.Clear()            'エッジ再検出による重複を防ぐ
 
-            formBroseIni.UseFileFlg = False         'ファイル読み込みではないことを記録
+            formBrowseIni.UseFileFlg = False         'ファイル読み込みではないことを記録
 
             ' Device types not listed here grab nothing, and the time box then shows the previous
             ' msec value.
@@ -398,7 +398,7 @@ Public Class Form_LINE_EDGE_SAMPLE
         CFviImageView1.Refresh()           '描画（カーソル消去）
 
         'エッジ検出関連パラメータ(Start)ユーザーが選択した内容をライブラリが期待する内容に変換し、エッジ検出オブジェクトに格納
-        fnLineEdgePraramSet()
+        fnLineEdgeParamSet()
 
 
         'エッジ検出実行
@@ -415,7 +415,7 @@ Public Class Form_LINE_EDGE_SAMPLE
     ''' 線検知の各種パラメータをユーザー入力から生成しメソッドにセット
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub fnLineEdgePraramSet()
+    Private Sub fnLineEdgeParamSet()
 
         'エッジ検出関連パラメータ(Start)
         m_lineedge.ScanLine = m_line.ToCFviLineSegment                                          'ラインオブジェクトを読み込み、エッジ検出オブジェクトに適用
@@ -450,7 +450,7 @@ Public Class Form_LINE_EDGE_SAMPLE
         Try
             m_timer.Start()
             ' Works on the image set in SrcImages(0) by the last grab or file load, with the
-            ' parameters from fnLineEdgePraramSet.
+            ' parameters from fnLineEdgeParamSet.
             m_lineedge.Execute()                                                       'エッジ検出実行（検出したいエッジは画面上の図形を想定）
             msec = m_timer.Stop()
             TextBoxTime.Text = msec.ToString("0.000")
