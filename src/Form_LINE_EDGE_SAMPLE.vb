@@ -98,8 +98,6 @@ Public Class Form_LINE_EDGE_SAMPLE
 
     Private Sub fnSetIniFile()
 
-        Dim frmBrose As New Form_BROWSEINI
-
         m_overlay.Figures.Clear()
 
         ' Reset to an empty string, not Nothing, so the Length test below works when the dialog is
