@@ -128,7 +128,7 @@ Public Class Math
         Dim y As Double = point.Y - axis.Y
 
         ' Coincident points have no direction, so the result stays Nothing.
-        If x = 0 And y = 0 = True Then
+        If x = 0 And y = 0 Then
 
         Else
 
